@@ -1,0 +1,57 @@
+Partial Class mainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ファイルFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 読み込みRToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ファイル保存 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 終了EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 作成CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 境界条件ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 入力編集EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 節点NToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 要素EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 拘束CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 解析AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FEMAToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示PToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 変形図DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MomentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 軸力ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents コピーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VersionVToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VersionVToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents 材料データMToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents 拘束ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 荷重LToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents キーポイント入力ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 要素作成EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents 拘束設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 拘束リセットToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 荷重設定LToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 荷重リセットRToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripButton4 As ToolStripButton
+    Friend WithEvents 新規作成NToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ファイルFToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents モデル作成CToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 境界条件BToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 編集EToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 解析AToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents 表示PToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents VersionVToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents 読み込みRToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents 保存SToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 終了EToolStripMenuItem1 As ToolStripMenuItem
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class mainForm
+    Inherits System.Windows.Forms.Form
+
+End Class
