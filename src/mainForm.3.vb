@@ -565,7 +565,7 @@ Partial Public Class mainForm
 #End Region
 
 #Region "ToolStripButton1_Click"
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click, 読み込みRToolStripMenuItem1.Click
 
         ' Resets the band count to 20 after input, because the colour tables were built for 20
         ' bands at load.
@@ -581,7 +581,7 @@ Partial Public Class mainForm
     ''' Runs the solver steps in order: bandwidth, stiffness assembly, boundary conditions, band
     ''' solve. Results are written only if none of them failed.
     ''' </summary>
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ファイル保存.Click
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ファイル保存.Click, FEM解析FToolStripMenuItem.Click, ToolStripButton5.Click, ToolStripButton2.Click, FEMAToolStripMenuItem.Click
         Dim bandmat As Integer
 
         Call band()
@@ -603,7 +603,7 @@ Partial Public Class mainForm
 
         Call output1()
 
-        表示PToolStripMenuItem.Enabled = True
+        表示PToolStripMenuItem1.Enabled = True
 
         ' Clears the input-stage flags after a successful solve.
         constsetflag = False
@@ -615,7 +615,7 @@ Partial Public Class mainForm
 #End Region
 
 #Region "ToolStripButton3_Click"
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         ' Copies the currently displayed diagram, not a redraw.
         Clipboard.SetData(DataFormats.Bitmap, PictureBox1.Image)
     End Sub

@@ -133,7 +133,7 @@ Partial Public Class mainForm
 
     End Sub
 
-    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click, 新規作成NToolStripMenuItem.Click
         境界条件BToolStripMenuItem.Enabled = False
         解析AToolStripMenuItem1.Enabled = False
         表示PToolStripMenuItem1.Enabled = False

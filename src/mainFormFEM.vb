@@ -645,7 +645,7 @@ SkipL5:
 SkipL6:     Next
     End Sub
 
-    Public Sub bandmatrix(ByVal okflag)
+    Public Sub bandmatrix(ByRef okflag)
         Dim i, j1, ia, j, L, m As Integer
         Dim pivot As Single
         Dim rij(mxnp) As Single
