@@ -189,6 +189,7 @@ Public Class keypoint
         Dim ip As Integer
 
         For ip = 1 To mainForm.totalkeypointno 'key point no.
+            DataGridView1.Rows.Add()
             DataGridView1(0, ip - 1).Value = ip
             DataGridView1(1, ip - 1).Value = mainForm.kpx(ip)
             DataGridView1(2, ip - 1).Value = mainForm.kpy(ip)

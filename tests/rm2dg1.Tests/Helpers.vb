@@ -76,9 +76,14 @@ Module Helpers
         Return ReadModel(name)
     End Function
 
-    ' Raises a mouse event of the picture at the screen point of model point (x, y).
-    Sub Mouse(f As mainForm, handler As String, x As Single, y As Single)
-        Dim args As New MouseEventArgs(MouseButtons.Left, 1, CInt(sx * x + xoff), CInt(sy * y + yoff), 0)
+    ' The screen point of model point (x, y).
+    Function At(x As Single, y As Single) As Point
+        Return New Point(CInt(sx * x + xoff), CInt(sy * y + yoff))
+    End Function
+
+    ' Raises a mouse event of the picture, with the left button, at screen point p.
+    Sub Mouse(f As mainForm, handler As String, p As Point)
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)
         GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PictureBox1, {args})
     End Sub
 
