@@ -159,4 +159,22 @@ Partial Public Class mainForm
 
     End Sub
 
+    Private Sub 節点NToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 節点NToolStripMenuItem1.Click
+        nodeedit.Show()
+    End Sub
+
+    Private Sub 材料要素EToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 材料要素EToolStripMenuItem.Click
+        material.Show()
+        elmedit.Show()
+    End Sub
+
+    Private Sub 拘束荷重CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 拘束荷重CToolStripMenuItem.Click
+        constraint.Show()
+        loadset.Show()
+    End Sub
+
+    Private Sub Version表示VToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Version表示VToolStripMenuItem.Click
+        MessageBox.Show("平面ラーメンの有限要素解析" & vbCrLf & "Ver.1.05 (2010/04)", "Version")
+    End Sub
+
 End Class
