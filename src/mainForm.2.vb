@@ -94,7 +94,7 @@ Partial Public Class mainForm
         For i = 1 To np
             ' Only nodes with at least one nonzero ifix entry are listed.
             If (ifix(3 * i - 2) <> 0 Or ifix(3 * i - 1) <> 0 Or ifix(3 * i) <> 0) Then
-                Print(1, SPC(4), i, Format(ifix(3 * i - 2), "0"), SPC(7), Format(tu0(3 * i - 2), "0.0"), SPC(7), Format(ifix(3 * i - 1), "0"), SPC(7), Format(tu0(3 * i - 1), "0.0"), SPC(9), Format(ifix(3 * i), "0"), SPC(9), Format(tu0(3 * i), "0.0"), vbCrLf)
+                Print(1, SPC(4), i, Format(ifix(3 * i - 2), "0"), SPC(7), Format(tu0(3 * i - 2), "0.0######"), SPC(7), Format(ifix(3 * i - 1), "0"), SPC(7), Format(tu0(3 * i - 1), "0.0######"), SPC(9), Format(ifix(3 * i), "0"), SPC(9), Format(tu0(3 * i), "0.0######"), vbCrLf)
             End If
         Next i
         Print(1, vbCrLf)
@@ -396,9 +396,9 @@ Partial Public Class mainForm
         For i = 1 To np
             If (ifix(3 * i - 2) <> 0 Or ifix(3 * i - 1) <> 0 Or ifix(3 * i) <> 0) Then
                 ' Support lines are written only for nodes with a nonzero ifix entry, so their
-                ' count should equal nb. Prescribed values keep one decimal: 0.04 is written as
-                ' 0.0.
-                Print(1, i & ", " & Format(ifix(3 * i - 2), "0") & ", " & Format(tu0(3 * i - 2), "0.0") & ", " & Format(ifix(3 * i - 1), "0") & ", " & Format(tu0(3 * i - 1), "0.0") & ", " & Format(ifix(3 * i), "0") & ", " & Format(tu0(3 * i), "0.0") & vbCrLf)
+                ' count should equal nb. Prescribed values keep up to seven decimals: 0.04 is
+                ' written as 0.04 and 1 as 1.0.
+                Print(1, i & ", " & Format(ifix(3 * i - 2), "0") & ", " & Format(tu0(3 * i - 2), "0.0######") & ", " & Format(ifix(3 * i - 1), "0") & ", " & Format(tu0(3 * i - 1), "0.0######") & ", " & Format(ifix(3 * i), "0") & ", " & Format(tu0(3 * i), "0.0######") & vbCrLf)
             End If
         Next
 

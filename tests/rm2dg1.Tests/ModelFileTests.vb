@@ -55,6 +55,13 @@ Public Class ModelFileTests
         Assert.Equal({4, 3, 1, 2, 1}, {g.np, g.ne, g.nm, g.nb, g.nf})
         Assert.Equal(1.0F, g.tu0(12))
         Assert.Equal(0.0001F, g.ai(1))
+        ' A settlement and a partial fixity keep their decimals.
+        f = ReadLines("2, 1, 1, 1, 0", "1, 0.0, 0.0", "2, 2.0, 0.0", "1, 1, 2, 1", "1, 2.0e8, 1.0e-2, 1.0e-4", "1, 1, 0.0, 1, -0.0125, 1, 0.75", "Settlement")
+        File.Delete(saved)
+        f.SaveFileDialog1.FileName = saved
+        f.保存SToolStripMenuItem.PerformClick()
+        g = ReadModel(saved)
+        Assert.Equal({-0.0125F, 0.75F}, {g.tu0(2), g.tu0(3)})
     End Sub
 
     <Fact>
