@@ -601,9 +601,10 @@ SkipL4:             r = i + j
                     tk(i, j + 1) = 0.0
 SkipL5:
                 Next
-                ' A unit diagonal with zero load makes this equation yield zero.
+                ' A unit diagonal with the known value as its load makes this equation yield that
+                ' value.
                 tk(i, 1) = 1.0
-                tf(i) = 0.0
+                tf(i) = tuuxy
             End If
 
             If (j1 = 1 And (i Mod 3) = 0) Then
