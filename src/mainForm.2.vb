@@ -251,8 +251,8 @@ Partial Public Class mainForm
             Print(1, SPC(2), k, ii(k), Format(fl(1), "0.0000e+0"), Format(fl(2), "0.0000e+0"), Format(fl(3), "0.0000e+0"), vbCrLf)
             Print(1, SPC(12), jj(k), Format(fl(4), "0.0000e+0"), Format(fl(5), "0.0000e+0"), Format(fl(6), "0.0000e+0"), vbCrLf, vbCrLf)
 
-            ' The largest end moment by magnitude keeps its sign. maxelno records the start node
-            ' ii(k), and the status bar labels it a node.
+            ' The largest end moment by magnitude keeps its sign. maxelno records the node at that
+            ' end, ii(k) or jj(k), and the status bar labels it a node.
             If Math.Abs(fl(3)) >= Math.Abs(maxmoment) Then
                 maxmoment = fl(3)
                 maxelno = i
@@ -260,7 +260,7 @@ Partial Public Class mainForm
 
             If Math.Abs(fl(6)) >= Math.Abs(maxmoment) Then
                 maxmoment = fl(6)
-                maxelno = i
+                maxelno = j
             End If
 
             '  軸力の最大値散布図用要素取り出し
@@ -271,12 +271,12 @@ Partial Public Class mainForm
 
             If Math.Abs(fl(2)) >= Math.Abs(maxshearforce) Then
                 maxshearforce = fl(2)
-                maxsfelno = i
+                maxsfelno = k
             End If
 
             If Math.Abs(fl(5)) >= Math.Abs(maxshearforce) Then
                 maxshearforce = fl(5)
-                maxsfelno = i
+                maxsfelno = k
             End If
 
         Next k
