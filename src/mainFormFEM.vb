@@ -82,8 +82,11 @@ Partial Public Class mainForm
             tu0(i) = 0.0
             tf(i) = 0.0
             ifix(i) = 0
-            xx(i) = 0.0
-            yy(i) = 0.0
+            ' xx and yy are indexed by node, so only the first np entries are cleared.
+            If i <= np Then
+                xx(i) = 0.0
+                yy(i) = 0.0
+            End If
             tf0(i) = 0.0
         Next
 
