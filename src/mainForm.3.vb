@@ -64,6 +64,14 @@ Partial Public Class mainForm
 
         Dim i As Integer
 
+        ' With no end moment anywhere there is nothing to scale the ordinates by, so the deformed
+        ' shape is shown instead, as the axial force diagram does.
+        If maxmoment = 0 Then
+            MessageBox.Show("すべての要素の曲げモーメントがゼロです。")
+            deformed()
+            Exit Sub
+        End If
+
         bmp = New Bitmap(PictureBox1.Width, PictureBox1.Height)
         PictureBox1.Image = bmp
         g = Graphics.FromImage(PictureBox1.Image)
@@ -125,8 +133,7 @@ Partial Public Class mainForm
             End If
 
             ' Ordinates are in model units, with the largest end moment drawn at 10% of dxy.
-            ' Example: dxy=10, moment 50, maxmoment 100 gives an offset of 0.5. maxmoment must be
-            ' nonzero.
+            ' Example: dxy=10, moment 50, maxmoment 100 gives an offset of 0.5.
             cx = mapsize * moment(k, 1) / Abs(maxmoment)
             cy = mapsize * moment(k, 2) / Abs(maxmoment)
 
@@ -190,6 +197,12 @@ Partial Public Class mainForm
 
         Dim i As Integer
 
+        If maxshearforce = 0 Then
+            MessageBox.Show("すべての要素のせん断力がゼロです。")
+            deformed()
+            Exit Sub
+        End If
+
         bmp = New Bitmap(PictureBox1.Width, PictureBox1.Height)
         PictureBox1.Image = bmp
         g = Graphics.FromImage(PictureBox1.Image)
@@ -249,7 +262,7 @@ Partial Public Class mainForm
             End If
 
             ' Shear is one value per member, so both ends get the same offset and the diagram is a
-            ' band parallel to the member. maxshearforce must be nonzero.
+            ' band parallel to the member.
             cx = mapsize * shearforce(k) / Abs(maxshearforce)
             cy = mapsize * shearforce(k) / Abs(maxshearforce)
 
