@@ -311,6 +311,8 @@ Partial Public Class mainForm
             If Math.Abs(distheta1) >= tu1 Then tu1 = Math.Abs(distheta1)
             If Math.Abs(distheta2) >= tu1 Then tu1 = Math.Abs(distheta2)
         Next
+        ' Moments alone leave tu1 at zero; 1 avoids dividing zero by zero below.
+        If tu1 = 0.0 Then tu1 = 1.0
         Dim mypenreen As New Pen(Color.Green)
         mypenreen.Width = 3
         For i = 1 To nf

@@ -76,6 +76,16 @@ Module Helpers
         Return ReadModel(name)
     End Function
 
+    ' The number of pixels of colour c in every second row and column of the picture.
+    Function Count(f As mainForm, c As Color) As Integer
+        Dim b As Bitmap = f.PictureBox1.Image
+        For x As Integer = 0 To b.Width - 1 Step 2
+            For y As Integer = 0 To b.Height - 1 Step 2
+                If b.GetPixel(x, y).ToArgb() = c.ToArgb() Then Count += 1
+            Next
+        Next
+    End Function
+
     ' The screen point of model point (x, y).
     Function At(x As Single, y As Single) As Point
         Return New Point(CInt(sx * x + xoff), CInt(sy * y + yoff))

@@ -11,6 +11,10 @@ Public Class ModelFileTests
         Assert.Equal(10.0F, f.tf0(4))
         Assert.True(f.境界条件BToolStripMenuItem.Enabled And f.解析AToolStripMenuItem1.Enabled And f.編集EToolStripMenuItem.Enabled)
         Assert.Equal(Color.Black.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(CInt(sx * 3 + xoff), CInt(sy * 4 + yoff)).ToArgb())
+        ' A load of a moment alone is still drawn.
+        f = ReadLines("2, 1, 1, 1, 1", "1, 0.0, 0.0", "2, 2.0, 0.0", "1, 1, 2, 1", "1, 2.0e8, 1.0e-2, 1.0e-4",
+                      "1, 1, 0.0, 1, 0.0, 1, 1.0", "2, 0.0, 0.0, 5.0", "Moment")
+        Assert.True(Count(f, Color.Green) > 0)
         ' More nodes than a third of the arrays hold.
         Dim lines As New List(Of String) From {"400, 399, 1, 1, 0"}
         lines.AddRange(Enumerable.Range(1, 400).Select(Function(i) i & ", " & i & ".0, 0.0"))
