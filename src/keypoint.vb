@@ -21,9 +21,9 @@ Public Class keypoint
 
         ' The point arrays are 1-based; grid rows are 0-based, with columns number, x, y.
         For ki = 1 To mainForm.totalkeypointno
-            km = DataGridView1(0, ki - 1).Value
-            mainForm.kpx(ki) = DataGridView1(1, ki - 1).Value
-            mainForm.kpy(ki) = DataGridView1(2, ki - 1).Value
+            km = Val(DataGridView1(0, ki - 1).Value)
+            mainForm.kpx(ki) = Val(DataGridView1(1, ki - 1).Value)
+            mainForm.kpy(ki) = Val(DataGridView1(2, ki - 1).Value)
 
             If mainForm.kpx(ki) > xmax Then xmax = mainForm.kpx(ki)
             If mainForm.kpy(ki) > ymax Then ymax = mainForm.kpy(ki)

@@ -17,8 +17,8 @@ Public Class nodeedit
 
         ' Columns: node, x, y. Nodes are numbered by their row, as datainput requires.
         For i = 1 To mainForm.np
-            mainForm.xx(i) = DataGridView1(1, i - 1).Value
-            mainForm.yy(i) = DataGridView1(2, i - 1).Value
+            mainForm.xx(i) = Val(DataGridView1(1, i - 1).Value)
+            mainForm.yy(i) = Val(DataGridView1(2, i - 1).Value)
 
             If mainForm.xx(i) > xmax Then xmax = mainForm.xx(i)
             If mainForm.yy(i) > ymax Then ymax = mainForm.yy(i)

@@ -36,7 +36,12 @@ Public Class BuildTests
         Assert.Equal({2, 3, 1.5F}, {f.totalkeypointno, f.kpx(2), f.kpy(2)})
         k.Button3.PerformClick()
         f.キーポイント入力ToolStripMenuItem.PerformClick()
-        Assert.Equal({"1 0 0", "2 3 1.5"}, Grid(Global.rm2dg1.My.MyProject.Forms.keypoint.DataGridView1))
+        k = Global.rm2dg1.My.MyProject.Forms.keypoint
+        Assert.Equal({"1 0 0", "2 3 1.5"}, Grid(k.DataGridView1))
+        ' Text that is no number is read as 0.
+        k.DataGridView1(1, 1).Value = "abc"
+        k.Button1.PerformClick()
+        Assert.Equal(0.0F, f.kpx(2))
     End Sub
 
     <Fact>

@@ -16,6 +16,10 @@ Public Class EditTests
         Assert.Equal(scale * 6 / 12, sx, 3)
         f.FEM解析FToolStripMenuItem.PerformClick()
         Assert.Contains("   3        1.2000e+1     4.0000e+0", File.ReadAllText("kekka"))
+        ' Text that is no number is read as 0.
+        n.DataGridView1(2, 2).Value = "abc"
+        n.Button1.PerformClick()
+        Assert.Equal(0.0F, f.yy(3))
     End Sub
 
     <Fact>
