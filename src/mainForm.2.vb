@@ -591,7 +591,7 @@ Partial Public Class mainForm
         End If
 
         ' The title is drawn last so that it sits on top of the curves and labels.
-        g.DrawString("変形図(Deformed Shape)", myfont4, Brushes.Black, 0.01 * dxy, 0.01 * dxy)
+        g.DrawString("変形図(Deformed Shape)", myfont4, Brushes.Black, 0.01 * PictureBox1.Width, 0.01 * PictureBox1.Height)
 
     End Sub
 

@@ -179,7 +179,7 @@ Partial Public Class mainForm
             End If
         Next
 
-        g.DrawString("曲げモーメント図(B.M.D.)", myfont4, System.Drawing.Brushes.Black, 0.02 * dxy, 0.025 * dxy)
+        g.DrawString("曲げモーメント図(B.M.D.)", myfont4, System.Drawing.Brushes.Black, 0.02 * PictureBox1.Width, 0.025 * PictureBox1.Height)
 
         m = 0.2 * PictureBox1.Width
         a = 0.96 * PictureBox1.Height
@@ -302,7 +302,7 @@ Partial Public Class mainForm
             End If
         Next
 
-        g.DrawString("せん断力図(S.F.D.)", myfont4, System.Drawing.Brushes.Black, 0.02 * dxy, 0.025 * dxy)
+        g.DrawString("せん断力図(S.F.D.)", myfont4, System.Drawing.Brushes.Black, 0.02 * PictureBox1.Width, 0.025 * PictureBox1.Height)
 
         m = 0.2 * PictureBox1.Width
         a = 0.96 * PictureBox1.Height
@@ -457,7 +457,7 @@ Partial Public Class mainForm
             ' The legend draws into g, so it must run after g has been replaced for this diagram.
             Call hanrei()
 
-            g.DrawString("軸力図（Axial Force Diagram)", myfont4, System.Drawing.Brushes.Black, 0.02 * dxy, 0.025 * dxy)
+            g.DrawString("軸力図（Axial Force Diagram)", myfont4, System.Drawing.Brushes.Black, 0.02 * PictureBox1.Width, 0.025 * PictureBox1.Height)
 
             Dim x, y As Single
             x = 0.2 * PictureBox1.Width
