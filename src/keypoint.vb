@@ -90,8 +90,6 @@ Public Class keypoint
     Sub kpdraw()
         'draw the key point
 
-        Dim Pen1 As System.Drawing.Pen
-        Dim Font_KPno As New Font("Century", 10)
         Dim Font_XY As New Font("Century", 8)
 
         Dim km As Integer
@@ -104,7 +102,6 @@ Public Class keypoint
 
         mainForm.PictureBox1.Image = bmp 'you have to do this first
         g = Graphics.FromImage(mainForm.PictureBox1.Image) 'you have to change graphics object to the same image as pic1
-        Pen1 = New Pen(Color.Black, 2)
 
         g.Clear(Color.White)
 
@@ -113,9 +110,7 @@ Public Class keypoint
         ' side is 5 and CInt(2.5) gives 2.
         YkpgrL = CInt(XkpgrL / 2)
 
-        Dim n_kp As Integer
-        n_kp = mainForm.totalkeypointno
-        For km = 1 To n_kp
+        For km = 1 To mainForm.totalkeypointno
             xkp = mainForm.kpx(km)
             ykp = mainForm.kpy(km)
             xkpgr = sx * xkp + xoff

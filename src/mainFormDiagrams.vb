@@ -77,13 +77,10 @@ Partial Public Class mainForm
         g = Graphics.FromImage(PictureBox1.Image)
 
         Dim p1x, p1y, p2x, p2y As Single
-        Dim ang, cx, cy, dx, dy, px, py, px1, py1, px2, py2 As Single
-        Dim myColor As System.Drawing.Color = System.Drawing.Color.Red
+        Dim cx, cy, dx, dy, px, py As Single
 
-        Dim myPen As New System.Drawing.Pen(myColor)
+        Dim myPen As New System.Drawing.Pen(System.Drawing.Color.Red)
         myPen.Width = 2
-
-        Dim t As Single
 
         For i = 1 To ne
             ax = xx(ii(i))
@@ -208,11 +205,10 @@ Partial Public Class mainForm
         g = Graphics.FromImage(PictureBox1.Image)
 
         Dim p1x, p1y As Single
-        Dim p2x, p2y As Single, ang As Single, r As Single
-        Dim cx, cy As Single, dx, dy, px, py, px1, py1, px2, py2 As Single
-        Dim myColor As System.Drawing.Color = System.Drawing.Color.Red
+        Dim p2x, p2y As Single, r As Single
+        Dim cx, cy As Single, dx, dy, px, py As Single
 
-        Dim myPen As New System.Drawing.Pen(myColor)
+        Dim myPen As New System.Drawing.Pen(System.Drawing.Color.Red)
         myPen.Width = 2
 
         For i = 1 To ne
@@ -240,7 +236,6 @@ Partial Public Class mainForm
         mapsize = 0.1 * dxy
 
         Dim qx(11), qy(11), wx(11), wy(11) As Single
-        Dim t As Single
         Dim vx(6), vy(6) As Single
 
         For k = 1 To ne
@@ -382,7 +377,7 @@ Partial Public Class mainForm
 
         Dim i, n1, n2, color As Integer
         Dim delcolor As Single
-        Dim x1, y1, x2, y2 As Single
+        Dim x1, y1 As Single
         Dim p1x, p1y, p2x, p2y As Single
 
         ' Splits the axial force range into cntno equal bands. A zero width means every member has
@@ -477,7 +472,7 @@ Partial Public Class mainForm
     Public Sub hanrei()
 
         Dim v1, v2, str As Single
-        Dim cw, branch, xs, ys As Single
+        Dim cw, branch As Single
         Dim c, x(4), y(4), leng1 As Single
         Dim cnt As Integer
 
@@ -487,10 +482,8 @@ Partial Public Class mainForm
 
         branch = PictureBox1.Height / 2 / cntno
 
-        xs = 0.89 * PictureBox1.Width
-        ys = 0.25 * PictureBox1.Height
-        c = xs
-        leng1 = ys
+        c = 0.89 * PictureBox1.Width
+        leng1 = 0.25 * PictureBox1.Height
 
         ' str steps down by one band width per bar. After the loop it equals axfmin, which is
         ' printed at the bottom.

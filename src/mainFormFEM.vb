@@ -81,7 +81,6 @@ Partial Public Class mainForm
             tu(i) = 0.0
             tu0(i) = 0.0
             tf(i) = 0.0
-            ifix(i) = 0
             ' xx and yy are indexed by node, so only the first np entries are cleared.
             If i <= np Then
                 xx(i) = 0.0
@@ -224,7 +223,6 @@ Partial Public Class mainForm
     End Sub
     Public Sub elmdraw()   'Draw a figure
         Const pai As Double = 3.14159
-        Dim xx1(mxnp), yy1(mxnp), kpxgr(mxnp) As Single
         Dim x1, y1, x2, y2, x11, x21, y11, y21 As Single
         Dim i, ip As Integer
         Dim px1, py1, x4, y4, x5, y5, xx4, yy4, xx5, yy5 As Single
@@ -424,7 +422,7 @@ Partial Public Class mainForm
     ''' </summary>
     Private Sub band()
         'Introduce a band width
-        Dim ima, imb, imc, imd, jin As Integer
+        Dim ima, imb, imc, imd As Integer
         Dim ib1, ib2, igdm As Integer
         imd = 0
         For ima = 1 To ne
@@ -438,7 +436,6 @@ Partial Public Class mainForm
             igdm = ib2 - ib1
             If igdm >= imd Then
                 imd = igdm
-                jin = ima
             End If
         Next
         ibh = 3 * (imd + 1)             'band width
@@ -580,7 +577,7 @@ skipL3:
         Dim l As Integer
         Dim x1, y1, x2, y2, dd1, dd2, dd3 As Single
         Dim l1, m1, mbd As Integer
-        Dim il, tuuxy, sigb As Single
+        Dim tuuxy, sigb As Single
 
         in1 = ibh - 1
         For i = 1 To n3
@@ -614,9 +611,8 @@ SkipL5:
 
             If (j1 = 1 And (i Mod 3) = 0) Then
                 tuuxy = tu0(i)
-                il = tuuxy
                 ' A ratio of 0 leaves the rotational row unchanged, so the rotation stays free.
-                If il = 0 Then
+                If tuuxy = 0 Then
                     GoTo SkipL6
                 End If
 
@@ -637,7 +633,7 @@ SkipL5:
                 dd2 = y2 - y1
                 dd3 = CSng(Math.Sqrt(dd1 ^ 2 + dd2 ^ 2))
 
-                If il <> 1 Then
+                If tuuxy <> 1 Then
                     ' Spring stiffness = p/(1-p)*6EI/L. Example: p = 0.5 gives 6EI/L, and p = 0.75
                     ' gives 18EI/L.
                     sigb = CSng(tuuxy / (1.0 - tuuxy) * 6.0 * ee(mm(mbd)) * ai(mm(mbd)) / dd3)

@@ -32,8 +32,6 @@ Partial Public Class mainForm
         Dim sfname As String
         Dim ip5 As Integer
 
-        Dim f2em As Boolean
-
         '  (1) データ書き出し
         sfname = "kekka"
 
@@ -322,9 +320,8 @@ Partial Public Class mainForm
 
         ' ファイルの存在をチェック
         fe1 = My.Computer.FileSystem.FileExists("c:\Program files\hidemaru\hidemaru.exe")
-        f2em = My.Computer.FileSystem.FileExists("C:\Program Files\Microsoft Office\Office\excel.exe")
 
-        Dim i1, ik1, ik2, shpp, shpp1, shpp2 As String
+        Dim i1, ik1, ik2, shpp, shpp2 As String
 
         ' This takes the drive part of windir: "C:\Windows" gives "C:". windir must contain a
         ' backslash.
@@ -332,7 +329,6 @@ Partial Public Class mainForm
         i1 = InStr(ik1, "\")
         ik2 = Mid(ik1, 1, i1 - 1)
         shpp = "c:\Program files\hidemaru\hidemaru "
-        shpp1 = "c:\Program files\Microsoft Office\Office\excel "
 
 
         If Environ("OS") = "Windows_NT" Then
