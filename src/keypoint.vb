@@ -44,10 +44,10 @@ Public Class keypoint
         Dim xgl, ygl, xgr, ygr As Single
 
         'draw area
-        xgl = CSng(0.12 * mainForm.PictureBox1.Width)
-        ygl = CSng(0.12 * mainForm.PictureBox1.Height)
-        xgr = CSng(0.88 * mainForm.PictureBox1.Width)
-        ygr = CSng(0.88 * mainForm.PictureBox1.Height)
+        xgl = 0.12 * mainForm.PictureBox1.Width
+        ygl = 0.12 * mainForm.PictureBox1.Height
+        xgr = 0.88 * mainForm.PictureBox1.Width
+        ygr = 0.88 * mainForm.PictureBox1.Height
 
         ' Widens a zero span so the scale divisions below do not divide by zero when all points
         ' share one y or one x.
@@ -58,31 +58,31 @@ Public Class keypoint
         End If
 
         ' dxy is the larger data span and sizes the axis arrows in data units.
-        dxy = CSng(Math.Abs(xmax - xmin))
+        dxy = Math.Abs(xmax - xmin)
 
         If Math.Abs(ymax - ymin) > dxy Then dxy = Math.Abs(ymax - ymin)
 
         ' Maps xmin to xgl and xmax to xgr. For a width of 500 with x from 0 to 10: xgl=60,
         ' xgr=440, sx=38, xoff=60, so x=10 lands at 440.
-        sx = CSng((xgr - xgl) / (xmax - xmin))
-        xoff = CSng((xgl * xmax - xgr * xmin) / (xmax - xmin))
+        sx = (xgr - xgl) / (xmax - xmin)
+        xoff = (xgl * xmax - xgr * xmin) / (xmax - xmin)
         ' sy is negative so larger y values are drawn higher, because screen y grows downward.
-        sy = CSng((ygl - ygr) / (ymax - ymin))
-        yoff = CSng((ygr * ymax - ygl * ymin) / (ymax - ymin))
+        sy = (ygl - ygr) / (ymax - ymin)
+        yoff = (ygr * ymax - ygl * ymin) / (ymax - ymin)
 
         'check if the scale of the figure gets distorted
         If Math.Abs(sx) < Math.Abs(sy) Then
-            If sy < 0 Then sy = CSng(-Math.Abs(sx))
-            If sy > 0 Then sy = CSng(Math.Abs(sx))
+            If sy < 0 Then sy = -Math.Abs(sx)
+            If sy > 0 Then sy = Math.Abs(sx)
 
-            yoff = CSng((ygl + ygr) / 2 - sy * (ymax + ymin) / 2)
+            yoff = (ygl + ygr) / 2 - sy * (ymax + ymin) / 2
         End If
 
         If Math.Abs(sy) < Math.Abs(sx) Then
-            If sx < 0 Then sx = CSng(-Math.Abs(sy))
-            If sx > 0 Then sx = CSng(Math.Abs(sy))
+            If sx < 0 Then sx = -Math.Abs(sy)
+            If sx > 0 Then sx = Math.Abs(sy)
 
-            xoff = CSng((xgl + xgr) / 2 - sx * (xmax + xmin) / 2)
+            xoff = (xgl + xgr) / 2 - sx * (xmax + xmin) / 2
         End If
 
     End Sub
@@ -105,10 +105,10 @@ Public Class keypoint
 
         g.Clear(Color.White)
 
-        XkpgrL = CInt(0.01 * mainForm.PictureBox1.Width)
+        XkpgrL = 0.01 * mainForm.PictureBox1.Width
         ' Half the square's side, so the square is centred on its point. For a width of 500, the
-        ' side is 5 and CInt(2.5) gives 2.
-        YkpgrL = CInt(XkpgrL / 2)
+        ' side is 5 and 2.5 rounds to 2.
+        YkpgrL = XkpgrL / 2
 
         For km = 1 To mainForm.totalkeypointno
             xkp = mainForm.kpx(km)
@@ -122,10 +122,10 @@ Public Class keypoint
             g.FillRectangle(Brushes.Green, xkpgr - YkpgrL, ykpgr - YkpgrL, XkpgrL, XkpgrL)
         Next km
 
-        xdl0 = CSng(0.15 * dxy) 'arrow length
-        ls = CSng(0.02 * dxy) 'arrow head line length
-        xp = 0.0#
-        yp = 0.0#
+        xdl0 = 0.15 * dxy 'arrow length
+        ls = 0.02 * dxy 'arrow head line length
+        xp = 0.0
+        yp = 0.0
 
         'draw x and y axes
         For km = 1 To 2
@@ -135,33 +135,33 @@ Public Class keypoint
                 xdl_right = xkp + xdl0
                 ydl_right = ykp
                 ' Head lines sit 20 degrees off the shaft, angled back toward the origin.
-                xl = CSng(xdl_right - ls * Math.Cos(20 * 3.14159 / 180))
-                yl = CSng(ydl_right + ls * Math.Sin(20 * 3.14159 / 180))
-                xr = CSng(xdl_right - ls * Math.Cos(20 * 3.14159 / 180))
-                yr = CSng(ydl_right - ls * Math.Sin(20 * 3.14159 / 180))
+                xl = xdl_right - ls * Math.Cos(20 * 3.14159 / 180)
+                yl = ydl_right + ls * Math.Sin(20 * 3.14159 / 180)
+                xr = xdl_right - ls * Math.Cos(20 * 3.14159 / 180)
+                yr = ydl_right - ls * Math.Sin(20 * 3.14159 / 180)
             End If
             If km = 2 Then
                 xdl_right = xkp
                 ydl_right = ykp + xdl0
                 ' 70 degrees from the x axis is 20 degrees off the vertical shaft.
-                xl = CSng(xdl_right + ls * Math.Cos(70 * 3.14159 / 180))
-                yl = CSng(ydl_right - ls * Math.Sin(70 * 3.14159 / 180))
-                xr = CSng(xdl_right - ls * Math.Cos(70 * 3.14159 / 180))
-                yr = CSng(ydl_right - ls * Math.Sin(70 * 3.14159 / 180))
+                xl = xdl_right + ls * Math.Cos(70 * 3.14159 / 180)
+                yl = ydl_right - ls * Math.Sin(70 * 3.14159 / 180)
+                xr = xdl_right - ls * Math.Cos(70 * 3.14159 / 180)
+                yr = ydl_right - ls * Math.Sin(70 * 3.14159 / 180)
             End If
 
-            xkpgr = CSng(sx * xkp + xoff)
-            ykpgr = CSng(sy * ykp + yoff)
+            xkpgr = sx * xkp + xoff
+            ykpgr = sy * ykp + yoff
 
-            xq = CSng(sx * xdl_right + xoff)
-            yq = CSng(sy * ydl_right + yoff)
+            xq = sx * xdl_right + xoff
+            yq = sy * ydl_right + yoff
 
             g.DrawLine(Pens.Red, xkpgr, ykpgr, xq, yq)
 
-            xv = CSng(xl * sx + xoff)
-            yv = CSng(yl * sy + yoff)
-            xw = CSng(xr * sx + xoff)
-            yw = CSng(yr * sy + yoff)
+            xv = xl * sx + xoff
+            yv = yl * sy + yoff
+            xw = xr * sx + xoff
+            yw = yr * sy + yoff
             g.DrawLine(Pens.Red, xq, yq, xv, yv)
             g.DrawLine(Pens.Red, xq, yq, xw, yw)
 

@@ -501,10 +501,10 @@ Partial Public Class mainForm
             y(4) = leng1
 
             Dim points As Point() = New Point() _
-                {New Point(CInt(x(4)), CInt(y(4))), _
-                New Point(CInt(x(1)), CInt(y(1))), _
-                New Point(CInt(x(2)), CInt(y(2))), _
-                New Point(CInt(x(3)), CInt(y(3)))}
+                {New Point(x(4), y(4)), _
+                New Point(x(1), y(1)), _
+                New Point(x(2), y(2)), _
+                New Point(x(3), y(3))}
 
             g.FillPolygon(colormap(cnt), points)
 

@@ -561,7 +561,7 @@ skipL3:
             ' rho*A*L*9.8, is split half to each end node in -y.
             If CheckBox1.Checked = True Then
                 rho = Val(TextBox1.Text)
-                ro = CSng(rho * al * sil * 9.8)
+                ro = rho * al * sil * 9.8
                 tf(3 * ie1 - 1) = tf(3 * ie1 - 1) - ro / 2.0
                 tf(3 * je1 - 1) = tf(3 * je1 - 1) - ro / 2.0
                 ' The end moments are equal and opposite, W*L*cos/12. Example: W = 120 on a
@@ -617,7 +617,7 @@ SkipL5:
                 End If
 
                 ' i is a multiple of 3 here, so this division is exact.
-                ic = CInt(i / 3)
+                ic = i / 3
                 For l = 1 To ne
                     l1 = ii(l)
                     m1 = jj(l)
@@ -631,12 +631,12 @@ SkipL5:
                 y2 = yy(m1)
                 dd1 = x2 - x1
                 dd2 = y2 - y1
-                dd3 = CSng(Math.Sqrt(dd1 ^ 2 + dd2 ^ 2))
+                dd3 = Math.Sqrt(dd1 ^ 2 + dd2 ^ 2)
 
                 If tuuxy <> 1 Then
                     ' Spring stiffness = p/(1-p)*6EI/L. Example: p = 0.5 gives 6EI/L, and p = 0.75
                     ' gives 18EI/L.
-                    sigb = CSng(tuuxy / (1.0 - tuuxy) * 6.0 * ee(mm(mbd)) * ai(mm(mbd)) / dd3)
+                    sigb = tuuxy / (1.0 - tuuxy) * 6.0 * ee(mm(mbd)) * ai(mm(mbd)) / dd3
                     tk(i, 1) = tk(i, 1) + sigb
                 Else
                     ' The very large diagonal acts as a rigid restraint without removing the row.
