@@ -27,7 +27,7 @@ Partial Public Class mainForm
     Public tuux, tuuy, tuth As Single
 
     Dim maxmoment As Single
-    Dim maxelno As Integer
+    Dim maxmomentno As Integer
     Dim maxshearforce As Single
     Dim maxsfelno As Integer
 

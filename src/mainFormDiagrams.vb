@@ -58,7 +58,7 @@ Partial Public Class mainForm
 
 #Region "曲げモーメント図描画"
     Private Sub momentdraw()
-        Dim a, m, ax, ay, bx, by As Single
+        Dim x, y, ax, ay, bx, by As Single
 
         Dim mapsize As Single = 0.14 * PictureBox1.Width
 
@@ -178,9 +178,9 @@ Partial Public Class mainForm
 
         g.DrawString("曲げモーメント図(B.M.D.)", myfont4, System.Drawing.Brushes.Black, 0.02 * PictureBox1.Width, 0.025 * PictureBox1.Height)
 
-        m = 0.2 * PictureBox1.Width
-        a = 0.96 * PictureBox1.Height
-        g.DrawString(name0 & " ( " & Now & " )", myfont4, System.Drawing.Brushes.Black, m, a)
+        x = 0.2 * PictureBox1.Width
+        y = 0.96 * PictureBox1.Height
+        g.DrawString(name0 & " ( " & Now & " )", myfont4, System.Drawing.Brushes.Black, x, y)
 
 
     End Sub
@@ -188,7 +188,7 @@ Partial Public Class mainForm
 
 #Region "せん断力図描画"
     Public Sub shearforcedraw()
-        Dim a, m, ax, ay, bx, by As Single
+        Dim x, y, ax, ay, bx, by As Single
 
         Dim mapsize As Single = 0.14 * PictureBox1.Width
 
@@ -299,9 +299,9 @@ Partial Public Class mainForm
 
         g.DrawString("せん断力図(S.F.D.)", myfont4, System.Drawing.Brushes.Black, 0.02 * PictureBox1.Width, 0.025 * PictureBox1.Height)
 
-        m = 0.2 * PictureBox1.Width
-        a = 0.96 * PictureBox1.Height
-        g.DrawString(name0 & " ( " & Now & " )", myfont1, System.Drawing.Brushes.Black, m, a)
+        x = 0.2 * PictureBox1.Width
+        y = 0.96 * PictureBox1.Height
+        g.DrawString(name0 & " ( " & Now & " )", myfont1, System.Drawing.Brushes.Black, x, y)
 
 
     End Sub
@@ -471,7 +471,7 @@ Partial Public Class mainForm
     ''' </summary>
     Public Sub hanrei()
 
-        Dim v1, v2, str As Single
+        Dim v1, value As Single
         Dim cw, branch As Single
         Dim c, x(4), y(4), leng1 As Single
         Dim cnt As Integer
@@ -485,9 +485,9 @@ Partial Public Class mainForm
         c = 0.89 * PictureBox1.Width
         leng1 = 0.25 * PictureBox1.Height
 
-        ' str steps down by one band width per bar. After the loop it equals axfmin, which is
+        ' value steps down by one band width per bar. After the loop it equals axfmin, which is
         ' printed at the bottom.
-        str = axfmax
+        value = axfmax
 
         For cnt = cntno To 1 Step -1
 
@@ -508,21 +508,21 @@ Partial Public Class mainForm
 
             g.FillPolygon(colormap(cnt), points)
 
-            If cnt Mod 2 = 0 Then g.DrawString(Format(str, " 0.000e+00"), myfont2, System.Drawing.Brushes.Black, x(1), leng1 - 0.6 * branch)
+            If cnt Mod 2 = 0 Then g.DrawString(Format(value, " 0.000e+00"), myfont2, System.Drawing.Brushes.Black, x(1), leng1 - 0.6 * branch)
 
             leng1 = leng1 + branch
 
-            str = str - v1
+            value = value - v1
 
         Next
 
-        g.DrawString(Format(str, " 0.000e+00"), myfont2, System.Drawing.Brushes.Black, x(1), leng1 - 0.6 * branch)
+        g.DrawString(Format(value, " 0.000e+00"), myfont2, System.Drawing.Brushes.Black, x(1), leng1 - 0.6 * branch)
 
     End Sub
 #End Region
 
 #Region "フォームの初期化"
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub mainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         境界条件BToolStripMenuItem.Enabled = False
         解析AToolStripMenuItem1.Enabled = False
@@ -634,7 +634,7 @@ Partial Public Class mainForm
 #End Region
 
 #Region "Formを閉じる際の確認"
-    Private Sub Form1_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub mainForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dim result As DialogResult = MessageBox.Show("終了してよろしいですか？", "確認", MessageBoxButtons.OKCancel, _
                                                MessageBoxIcon.Question)

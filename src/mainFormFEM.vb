@@ -228,7 +228,7 @@ Partial Public Class mainForm
         Dim px1, py1, x4, y4, x5, y5, xx4, yy4, xx5, yy5 As Single
         Dim ips, k As Integer
         Dim theta1 As Single
-        Dim dise, tu1, distheta1, distheta2, dispy1 As Single
+        Dim dise, tfmax, tfx, tfy, dispy1 As Single
         Dim ipb, ifx, ify, ifr As Integer
 
 
@@ -238,7 +238,7 @@ Partial Public Class mainForm
         '      create graphics object
         g = Graphics.FromImage(PictureBox1.Image)
 
-        Dim mypenred2 As New Pen(Color.Black, 2)
+        Dim mypenblack2 As New Pen(Color.Black, 2)
 
         ' Background color
         g.Clear(Color.White)
@@ -252,7 +252,7 @@ Partial Public Class mainForm
             y11 = sy * y1 + yoff
             x21 = sx * x2 + xoff
             y21 = sy * y2 + yoff
-            g.DrawLine(mypenred2, x11, y11, x21, y21)
+            g.DrawLine(mypenblack2, x11, y11, x21, y21)
         Next
 
         'Coordinate axes
@@ -301,29 +301,29 @@ Partial Public Class mainForm
         dispy1 = 0.08 * dxy
         ' The largest x or y load component sets the scale. That load is drawn 0.08*dxy long and
         ' the others in proportion; moments are not drawn.
-        tu1 = 0.0
+        tfmax = 0.0
         For i = 1 To nf
             ips = loadno(i)
-            distheta1 = tf0(3 * ips - 2)
-            distheta2 = tf0(3 * ips - 1)
-            If Math.Abs(distheta1) >= tu1 Then tu1 = Math.Abs(distheta1)
-            If Math.Abs(distheta2) >= tu1 Then tu1 = Math.Abs(distheta2)
+            tfx = tf0(3 * ips - 2)
+            tfy = tf0(3 * ips - 1)
+            If Math.Abs(tfx) >= tfmax Then tfmax = Math.Abs(tfx)
+            If Math.Abs(tfy) >= tfmax Then tfmax = Math.Abs(tfy)
         Next
-        ' Moments alone leave tu1 at zero; 1 avoids dividing zero by zero below.
-        If tu1 = 0.0 Then tu1 = 1.0
-        Dim mypenreen As New Pen(Color.Green)
-        mypenreen.Width = 3
+        ' Moments alone leave tfmax at zero; 1 avoids dividing zero by zero below.
+        If tfmax = 0.0 Then tfmax = 1.0
+        Dim mypengreen As New Pen(Color.Green)
+        mypengreen.Width = 3
         For i = 1 To nf
             ips = loadno(i)
-            distheta1 = tf0(3 * ips - 2)
-            distheta2 = tf0(3 * ips - 1)
+            tfx = tf0(3 * ips - 2)
+            tfy = tf0(3 * ips - 1)
             x1 = xx(ips)
             y1 = yy(ips)
-            ' Example: components 5 and 10 with tu1 = 10 give an arrow 0.04*dxy in x and 0.08*dxy
+            ' Example: components 5 and 10 with tfmax = 10 give an arrow 0.04*dxy in x and 0.08*dxy
             ' in y.
-            x2 = x1 + dispy1 * distheta1 / tu1
-            y2 = y1 + dispy1 * distheta2 / tu1
-            theta1 = Math.Atan2(distheta2, distheta1)
+            x2 = x1 + dispy1 * tfx / tfmax
+            y2 = y1 + dispy1 * tfy / tfmax
+            theta1 = Math.Atan2(tfy, tfx)
             ' Head barbs are 0.35 of the arrow length, 15 degrees (pai/12) off its direction.
             x4 = x2 - (0.35 * dispy1) * System.Math.Cos(theta1 + (pai / 12))
             y4 = y2 - (0.35 * dispy1) * System.Math.Sin(theta1 + (pai / 12))
@@ -337,9 +337,9 @@ Partial Public Class mainForm
             yy4 = y4 * sy + yoff
             xx5 = x5 * sx + xoff
             yy5 = y5 * sy + yoff
-            g.DrawLine(mypenreen, x11, y11, x21, y21)
-            g.DrawLine(mypenreen, x21, y21, xx4, yy4)
-            g.DrawLine(mypenreen, x21, y21, xx5, yy5)
+            g.DrawLine(mypengreen, x11, y11, x21, y21)
+            g.DrawLine(mypengreen, x21, y21, xx4, yy4)
+            g.DrawLine(mypengreen, x21, y21, xx5, yy5)
         Next
 
         'Constraint condtions

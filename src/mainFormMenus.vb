@@ -191,7 +191,7 @@ Partial Public Class mainForm
     Private Sub 表示PToolStripMenuItem1_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 表示PToolStripMenuItem1.MouseEnter
         ' The peaks are whatever the fields last held, which is zero before any analysis.
         ' "#.####e+0" shows up to four decimals in scientific notation.
-        ToolStripStatusLabel2.Text = "最大モーメント= " & Format(maxmoment, "#.####e+0") & " (節点 " & maxelno & " ) ,最大せん断力= " & Format(maxshearforce, "#.####e+0") & "(要素 " & maxsfelno & "), 最大軸力 = " & Format(axfmaximum, "#.####e+0") & " (要素 " & axfmaxelmno & ") ,最大変位 = " & Format(dispmax, "#.####e+0") & " (節点 " & maxdispno & " ) "
+        ToolStripStatusLabel2.Text = "最大モーメント= " & Format(maxmoment, "#.####e+0") & " (節点 " & maxmomentno & " ) ,最大せん断力= " & Format(maxshearforce, "#.####e+0") & "(要素 " & maxsfelno & "), 最大軸力 = " & Format(axfmaximum, "#.####e+0") & " (要素 " & axfmaxelmno & ") ,最大変位 = " & Format(dispmax, "#.####e+0") & " (節点 " & maxdispno & " ) "
 
     End Sub
 

@@ -249,16 +249,16 @@ Partial Public Class mainForm
             Print(1, SPC(2), k, ii(k), Format(fl(1), "0.0000e+0"), Format(fl(2), "0.0000e+0"), Format(fl(3), "0.0000e+0"), vbCrLf)
             Print(1, SPC(12), jj(k), Format(fl(4), "0.0000e+0"), Format(fl(5), "0.0000e+0"), Format(fl(6), "0.0000e+0"), vbCrLf, vbCrLf)
 
-            ' The largest end moment by magnitude keeps its sign. maxelno records the node at that
-            ' end, ii(k) or jj(k), and the status bar labels it a node.
+            ' The largest end moment by magnitude keeps its sign. maxmomentno records the node at
+            ' that end, ii(k) or jj(k), and the status bar labels it a node.
             If Math.Abs(fl(3)) >= Math.Abs(maxmoment) Then
                 maxmoment = fl(3)
-                maxelno = i
+                maxmomentno = i
             End If
 
             If Math.Abs(fl(6)) >= Math.Abs(maxmoment) Then
                 maxmoment = fl(6)
-                maxelno = j
+                maxmomentno = j
             End If
 
             '  軸力の最大値散布図用要素取り出し
@@ -346,7 +346,7 @@ Partial Public Class mainForm
         End If
 
         ' All four peaks are signed values, not absolute ones.
-        ToolStripStatusLabel2.Text = "最大モーメント= " & Format(maxmoment, "#.####e+0") & " (節点 " & maxelno & " ) ,最大せん断力= " & Format(maxshearforce, "#.####e+0") & "(要素 " & maxsfelno & "), 最大軸力 = " & Format(axfmaximum, "#.####e+0") & " (要素 " & axfmaxelmno & ") ,最大変位 = " & Format(dispmax, "#.####e+0") & " (節点 " & maxdispno & " ) "
+        ToolStripStatusLabel2.Text = "最大モーメント= " & Format(maxmoment, "#.####e+0") & " (節点 " & maxmomentno & " ) ,最大せん断力= " & Format(maxshearforce, "#.####e+0") & "(要素 " & maxsfelno & "), 最大軸力 = " & Format(axfmaximum, "#.####e+0") & " (要素 " & axfmaxelmno & ") ,最大変位 = " & Format(dispmax, "#.####e+0") & " (節点 " & maxdispno & " ) "
 
 
     End Sub
@@ -440,8 +440,8 @@ Partial Public Class mainForm
         Dim x3, y3, x4, y4 As Single
 
         Dim llx1, lly1, llx2, lly2 As Single
-        Dim llx3, llx4, lly4 As Single
-        Dim e11, e13, e33 As Single
+        Dim llx4, lly4 As Single
+        Dim ui, vi, uj, vj As Single
 
         Dim pen1 As Pen = New Pen(Color.Black, 2.0F)
 
@@ -521,17 +521,17 @@ Partial Public Class mainForm
             ll = Math.Sqrt((dx2 - dx1) ^ 2 + (dy2 - dy1) ^ 2)
             llx1 = (dx2 - dx1) / ll
             lly1 = (dy2 - dy1) / ll
-            e11 = tu(3 * ii(n) - 2)
-            e13 = tu(3 * ii(n) - 1)
-            e33 = tu(3 * jj(n) - 2)
-            llx3 = tu(3 * jj(n) - 1)
+            ui = tu(3 * ii(n) - 2)
+            vi = tu(3 * ii(n) - 1)
+            uj = tu(3 * jj(n) - 2)
+            vj = tu(3 * jj(n) - 1)
             r1 = tu(3 * ii(n) + 0)
             r2 = tu(3 * jj(n) + 0)
 
-            llx2 = llx1 * e11 + lly1 * e13
-            lly2 = -lly1 * e11 + llx1 * e13
-            llx4 = llx1 * e33 + lly1 * llx3
-            lly4 = -lly1 * e33 + llx1 * llx3
+            llx2 = llx1 * ui + lly1 * vi
+            lly2 = -lly1 * ui + llx1 * vi
+            llx4 = llx1 * uj + lly1 * vj
+            lly4 = -lly1 * uj + llx1 * vj
 
             ' Each element is drawn as 10 straight pieces. For m=9, ξ runs from 0.9 to 1.0.
             For m = 0 To 9

@@ -22,7 +22,7 @@ Module Helpers
         End Get
     End Property
 
-    ' A new main window, shown so that Form1_Load runs, working in a folder of its own where
+    ' A new main window, shown so that mainForm_Load runs, working in a folder of its own where
     ' output1's Shell finds the report editor stand-in, as the start command arranges.
     Function NewMain() As mainForm
         For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
