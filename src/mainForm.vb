@@ -7,22 +7,15 @@ Partial Public Class mainForm
     ' Common variables
     ' np : Number of total nodes
     ' ne : Number of elements
-    ' nb : Half band width
-    ' nf : Number of degrees of the freedom
+    ' nb : Number of constrained nodes
+    ' nf : Number of loaded nodes
     ' nm : Number of material sets
 
     Public totalkeypointno As Integer
 
     Public rho As Single
 
-    ''' <summary>
-    ''' n3 and ibh are Integers like the counts described above, and all six start at zero until
-    ''' set.
-    ''' </summary>
     Public np, ne, nb, nf, n3, ibh As Integer
-    ''' <summary>
-    ''' mm is an Integer array while nm is a plain Integer; the parentheses belong to mm only.
-    ''' </summary>
     Public nm As Integer
     Public tuux, tuuy, tuth As Single
 
@@ -39,14 +32,8 @@ Partial Public Class mainForm
     Dim maxdispno As Integer
     'Add End
 
-    ''' <summary>
-    ''' Every Boolean flag in this class starts False until code sets it.
-    ''' </summary>
     Public loadflag As Boolean
 
-    ''' <summary>
-    ''' Point is a value type, so both fields start at (0, 0) rather than Nothing.
-    ''' </summary>
     Public ptstart, ptend As Point
 
     Public drawflag As Boolean
@@ -54,10 +41,6 @@ Partial Public Class mainForm
     Public startX As Integer
     Public startY As Integer
 
-    ''' <summary>
-    ''' String fields start as Nothing, and a test against an empty string does not catch that
-    ''' state.
-    ''' </summary>
     Dim fname, name0 As String
 
     Public xmax, ymax As Single
